@@ -1,0 +1,38 @@
+Imports System.ComponentModel
+Imports System.IO
+Imports System.Net
+
+Public Class Updater
+
+    Dim InstallUpdateLocation As String
+
+    Private Sub Updater_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        InstallUpdateLocation = Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "YourNotes\YourNotes.exe")
+
+        Dim InstallUpdate As WebClient
+
+        InstallUpdate = New WebClient
+
+        AddHandler InstallUpdate.DownloadProgressChanged, AddressOf client_ProgressChanged
+        AddHandler InstallUpdate.DownloadFileCompleted, AddressOf client_DownloadCompleted
+
+        InstallUpdate.DownloadFileAsync(New Uri("https://updates.example/YourNotes.exe"), InstallUpdateLocation)
+
+        lbl_UpdateStatus.Text = "Download in Progress"
+    End Sub
+
+    Private Sub client_ProgressChanged(sender As Object, e As DownloadProgressChangedEventArgs)
+        Dim bytesin As Double = Double.Parse(e.BytesReceived.ToString())
+        Dim totalbytes As Double = Double.Parse(e.TotalBytesToReceive.ToString())
+        Dim percentage As Double = bytesin / totalbytes * 100
+
+        pgr_Update.Value = Integer.Parse(Math.Truncate(percentage).ToString())
+    End Sub
+
+    Private Sub client_DownloadCompleted(sender As Object, e As AsyncCompletedEventArgs)
+        MessageBox.Show("Download completed")
+        lbl_UpdateStatus.Text = "Download completed"
+        Process.Start(InstallUpdateLocation)
+        Application.Exit()
+    End Sub
+End Class
