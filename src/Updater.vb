@@ -16,7 +16,7 @@ Public Class Updater
         AddHandler InstallUpdate.DownloadProgressChanged, AddressOf client_ProgressChanged
         AddHandler InstallUpdate.DownloadFileCompleted, AddressOf client_DownloadCompleted
 
-        InstallUpdate.DownloadFileAsync(New Uri("https://updates.example/YourNotes.exe"), InstallUpdateLocation)
+        InstallUpdate.DownloadFileAsync(New Uri(My.Settings.UpdateLocation), InstallUpdateLocation)
 
         lbl_UpdateStatus.Text = "Download in Progress"
     End Sub
