@@ -38,21 +38,9 @@ Public Class NotesWindowTests
     End Sub
 
     <Fact>
-    Public Sub OpenNote_LoadsNoteByPromptedName()
+    Public Sub OpenNote_LoadsNoteByPromptedName_UnknownNameSaysSorryAndLoadsNothing()
         Directory.CreateDirectory(Notes)
         File.WriteAllText(Path.Combine(Notes, "todo.txt"), "call mum")
-        Ui.Run({},
-            Ui.Use(Of Global.YourNotes.YourNotes)(Sub(window) window.btn_OpenNote.PerformClick()),
-            Ui.Answer("OK", text:="todo"),
-            Ui.Use(Of Global.YourNotes.YourNotes)(
-                Sub(window)
-                    Assert.Equal("call mum", window.txt_Note.Text)
-                    window.Close()
-                End Sub))
-    End Sub
-
-    <Fact>
-    Public Sub OpenNote_UnknownName_SaysSorry_LoadsNothing()
         Ui.Run({},
             Ui.Use(Of Global.YourNotes.YourNotes)(
                 Sub(window)
@@ -64,6 +52,12 @@ Public Class NotesWindowTests
             Ui.Use(Of Global.YourNotes.YourNotes)(
                 Sub(window)
                     Assert.Equal("draft", window.txt_Note.Text)
+                    window.btn_OpenNote.PerformClick()
+                End Sub),
+            Ui.Answer("OK", text:="todo"),
+            Ui.Use(Of Global.YourNotes.YourNotes)(
+                Sub(window)
+                    Assert.Equal("call mum", window.txt_Note.Text)
                     window.Close()
                 End Sub))
     End Sub
