@@ -40,7 +40,7 @@ Public Class UpdaterTests
         Dim server As New HttpListener()
         server.Prefixes.Add("http://127.0.0.1:" & port & "/")
         server.Start()
-        Dim serving As Task = Task.Run(
+        Task.Run(
             Sub()
                 Dim context As HttpListenerContext = server.GetContext()
                 context.Response.ContentLength64 = served.Length
