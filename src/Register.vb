@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Security.Cryptography
 
 Public Class Register
 
@@ -18,7 +19,8 @@ Public Class Register
             Dim SaveUserInfo As StreamWriter
             SaveUserInfo = My.Computer.FileSystem.OpenTextFileWriter(UserInfoLocation, False)
             SaveUserInfo.WriteLine(Username)
-            SaveUserInfo.WriteLine(SecretCode)
+            Dim SecretCodeHash As New Rfc2898DeriveBytes(SecretCode, 16, 100000, HashAlgorithmName.SHA256)
+            SaveUserInfo.WriteLine(Convert.ToBase64String(SecretCodeHash.Salt) & ":" & Convert.ToBase64String(SecretCodeHash.GetBytes(32)))
             SaveUserInfo.Close()
             Me.Close()
         Else

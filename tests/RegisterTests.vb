@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Security.Cryptography
 Imports Xunit
 
 Public Class RegisterTests
@@ -19,12 +20,21 @@ Public Class RegisterTests
             End Sub)
     End Function
 
+    ' The account holds the username, then the secret code only as its salt and PBKDF2 hash.
+    Private Sub AssertAccount(username As String, secretCode As String)
+        Dim lines As String() = File.ReadAllLines(UserInfo)
+        Dim saltAndHash As String() = lines(1).Split(":"c)
+        Assert.Equal(2, lines.Length)
+        Assert.Equal(username, lines(0))
+        Assert.Equal(Convert.FromBase64String(saltAndHash(1)), New Rfc2898DeriveBytes(secretCode, Convert.FromBase64String(saltAndHash(0)), 100000, HashAlgorithmName.SHA256).GetBytes(32))
+    End Sub
+
     <Fact>
     Public Sub Register_CreateWritesAccount_ThenNotesWindowOpens()
         Ui.Run({"/register"},
             Create("ann", "1234", "1234"),
             Ui.Use(Of Global.YourNotes.YourNotes)(Sub(window) window.Close()))
-        Assert.Equal({"ann", "1234"}, File.ReadAllLines(UserInfo))
+        AssertAccount("ann", "1234")
     End Sub
 
     <Fact>
@@ -48,6 +58,6 @@ Public Class RegisterTests
             Ui.Answer("OK", message:="A local account has been found on this machine, creating a new account will delete your old account."),
             Create("new", "9999", "9999"),
             Ui.Use(Of Global.YourNotes.YourNotes)(Sub(window) window.Close()))
-        Assert.Equal({"new", "9999"}, File.ReadAllLines(UserInfo))
+        AssertAccount("new", "9999")
     End Sub
 End Class
