@@ -10,6 +10,12 @@ Public Class YourNotes
 
         Dim txtNoteText As String = txt_Note.Text
         Dim NoteName As String = InputBox("Give a name to your note: ")
+        If NoteName = "" Then
+            Exit Sub
+        ElseIf NoteName.IndexOfAny(System.IO.Path.GetInvalidFileNameChars()) >= 0 Then
+            MessageBox.Show("Sorry, but that name can't be used for a note.")
+            Exit Sub
+        End If
         LocalNotesLocation = System.IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "YourNotes\Notes\" & NoteName & ".txt")
 
         SaveNote = My.Computer.FileSystem.OpenTextFileWriter(LocalNotesLocation, False)
@@ -35,7 +41,7 @@ Public Class YourNotes
 
     Private Sub btn_OpenNote_Click(sender As Object, e As EventArgs) Handles btn_OpenNote.Click
         Dim NoteName As String = InputBox("Wich note would you like to open?")
-        LocalNotesLocation = System.IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "YourNotes\Notes\" & NoteName & ".txt")
+        LocalNotesLocation = System.IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "YourNotes\Notes\") & NoteName & ".txt"
 
         If My.Computer.FileSystem.FileExists(LocalNotesLocation) Then
             Dim ReadNote As StreamReader

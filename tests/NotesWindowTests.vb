@@ -21,19 +21,30 @@ Public Class NotesWindowTests
     End Sub
 
     <Fact>
-    Public Sub SaveNote_WritesNoteUnderPromptedName_ClearsNoteBox()
+    Public Sub SaveNote_WritesNoteUnderPromptedName_ClearsNoteBox_KeepsNoteWhenNameIsCancelledOrNotAFileName()
+        Dim saveAgain As Func(Of Boolean) = Ui.Use(Of Global.YourNotes.YourNotes)(
+            Sub(window)
+                Assert.Equal("buy milk", window.txt_Note.Text)
+                window.btn_SaveNote.PerformClick()
+            End Sub)
         Ui.Run({},
             Ui.Use(Of Global.YourNotes.YourNotes)(
                 Sub(window)
                     window.txt_Note.Text = "buy milk"
                     window.btn_SaveNote.PerformClick()
                 End Sub),
+            Ui.Answer("Cancel"),
+            saveAgain,
+            Ui.Answer("OK", text:="a/b"),
+            Ui.Answer("OK", message:="Sorry, but that name can't be used for a note."),
+            saveAgain,
             Ui.Answer("OK", text:="shopping"),
             Ui.Use(Of Global.YourNotes.YourNotes)(
                 Sub(window)
                     Assert.Equal("", window.txt_Note.Text)
                     window.Close()
                 End Sub))
+        Assert.Equal({Path.Combine(Notes, "shopping.txt")}, Directory.GetFiles(Notes))
         Assert.Equal("buy milk" & Environment.NewLine, File.ReadAllText(Path.Combine(Notes, "shopping.txt")))
     End Sub
 
