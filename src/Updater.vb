@@ -26,10 +26,17 @@ Public Class Updater
         Dim totalbytes As Double = Double.Parse(e.TotalBytesToReceive.ToString())
         Dim percentage As Double = bytesin / totalbytes * 100
 
-        pgr_Update.Value = Integer.Parse(Math.Truncate(percentage).ToString())
+        If totalbytes > 0 Then
+            pgr_Update.Value = Integer.Parse(Math.Truncate(percentage).ToString())
+        End If
     End Sub
 
     Private Sub client_DownloadCompleted(sender As Object, e As AsyncCompletedEventArgs)
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Download failed: " & e.Error.Message)
+            lbl_UpdateStatus.Text = "Download failed"
+            Exit Sub
+        End If
         MessageBox.Show("Download completed")
         lbl_UpdateStatus.Text = "Download completed"
         Process.Start(InstallUpdateLocation)

@@ -28,11 +28,8 @@ Public Class UpdaterTests
         Return File.ReadAllBytes(Path.Combine(folder, "Marker.exe"))
     End Function
 
-    <Fact>
-    Public Sub Update_DownloadsFromUpdateLocation_ThenStartsDownloadedProgram()
-        Directory.CreateDirectory(Ui.Folder) ' as an earlier run of the program left it
-        Dim marker As String = Path.Combine(Ui.Folder, "started.txt")
-        Dim served As Byte() = MarkerProgram(marker)
+    ' Answers the update request once from this machine with the status and body, and points UpdateLocation at it.
+    Private Shared Function Serve(status As Integer, body As Byte()) As HttpListener
         Dim probe As New Sockets.TcpListener(IPAddress.Loopback, 0)
         probe.Start()
         Dim port As Integer = CType(probe.LocalEndpoint, IPEndPoint).Port
@@ -42,23 +39,45 @@ Public Class UpdaterTests
         server.Start()
         Task.Run(
             Sub()
-                Dim context As HttpListenerContext = server.GetContext()
-                context.Response.ContentLength64 = served.Length
-                context.Response.OutputStream.Write(served, 0, served.Length)
-                context.Response.Close()
+                Dim response As HttpListenerResponse = server.GetContext().Response
+                response.StatusCode = status
+                response.ContentLength64 = body.Length
+                response.OutputStream.Write(body, 0, body.Length)
+                response.Close()
             End Sub)
         Global.YourNotes.My.MySettings.Default("UpdateLocation") = "http://127.0.0.1:" & port & "/YourNotes.exe"
+        Return server
+    End Function
+
+    ' Starts the program with /update against the server, takes the steps and returns the Updater.
+    Private Shared Function Update(server As HttpListener, ParamArray steps As Func(Of Boolean)()) As Global.YourNotes.Updater
         Dim updater As Global.YourNotes.Updater = Nothing
+        Directory.CreateDirectory(Ui.Folder) ' as an earlier run of the program left it
         Try
-            Ui.Run({"/update"},
-                Ui.Use(Of Global.YourNotes.Updater)(Sub(form) updater = form),
-                Ui.Answer("OK", message:="Download completed"))
+            Ui.Run({"/update"}, {Ui.Use(Of Global.YourNotes.Updater)(Sub(form) updater = form)}.Concat(steps).ToArray())
         Finally
             server.Stop()
         End Try
+        Return updater
+    End Function
+
+    <Fact>
+    Public Sub Update_DownloadsFromUpdateLocation_ThenStartsDownloadedProgram()
+        Dim marker As String = Path.Combine(Ui.Folder, "started.txt")
+        Dim served As Byte() = MarkerProgram(marker)
+        Dim updater As Global.YourNotes.Updater = Update(Serve(200, served), Ui.Answer("OK", message:="Download completed"))
         Assert.Equal(100, updater.pgr_Update.Value)
         Assert.Equal("Download completed", updater.lbl_UpdateStatus.Text)
         Assert.Equal(served, File.ReadAllBytes(Path.Combine(Ui.Folder, "YourNotes.exe")))
         Assert.True(Threading.SpinWait.SpinUntil(Function() File.Exists(marker), 10000), "The downloaded program was not started")
+    End Sub
+
+    <Fact>
+    Public Sub Update_FailedDownload_SaysSo()
+        Dim updater As Global.YourNotes.Updater = Update(Serve(404, {}),
+            Ui.Answer("OK", message:="Download failed: "),
+            Ui.Use(Of Global.YourNotes.Updater)(Sub(form) form.Close()))
+        Assert.Equal("Download failed", updater.lbl_UpdateStatus.Text)
+        updater.Dispose() ' closed as a dialog, it stays hidden for the next /update in this process
     End Sub
 End Class
