@@ -22,22 +22,19 @@ Public Class NotesWindowTests
 
     <Fact>
     Public Sub SaveNote_WritesNoteUnderPromptedName_ClearsNoteBox_KeepsNoteWhenNameIsCancelledOrNotAFileName()
-        Dim saveAgain As Func(Of Boolean) = Ui.Use(Of Global.YourNotes.YourNotes)(
+        Dim save As Func(Of Boolean) = Ui.Use(Of Global.YourNotes.YourNotes)(
             Sub(window)
                 Assert.Equal("buy milk", window.txt_Note.Text)
                 window.btn_SaveNote.PerformClick()
             End Sub)
         Ui.Run({},
-            Ui.Use(Of Global.YourNotes.YourNotes)(
-                Sub(window)
-                    window.txt_Note.Text = "buy milk"
-                    window.btn_SaveNote.PerformClick()
-                End Sub),
+            Ui.Use(Of Global.YourNotes.YourNotes)(Sub(window) window.txt_Note.Text = "buy milk"),
+            save,
             Ui.Answer("Cancel"),
-            saveAgain,
+            save,
             Ui.Answer("OK", text:="a/b"),
             Ui.Answer("OK", message:="Sorry, but that name can't be used for a note."),
-            saveAgain,
+            save,
             Ui.Answer("OK", text:="shopping"),
             Ui.Use(Of Global.YourNotes.YourNotes)(
                 Sub(window)
