@@ -36,8 +36,7 @@ Public Class Register
         If My.Computer.FileSystem.FileExists(UserInfoLocation) Then
             MessageBox.Show("A local account has been found on this machine, creating a new account will delete your old account.")
         Else
-            Dim MyDirectory As DirectoryInfo
-            MyDirectory = Directory.CreateDirectory(Path)
+            Directory.CreateDirectory(Path)
         End If
 
     End Sub

@@ -33,8 +33,7 @@ Public Class YourNotes
         If My.Computer.FileSystem.DirectoryExists(Path) Then
             'doesnt need to do anything
         Else
-            Dim MyDirectory As DirectoryInfo
-            MyDirectory = Directory.CreateDirectory(Path)
+            Directory.CreateDirectory(Path)
         End If
         LocalNotesLocation = System.IO.Path.Combine(My.Computer.FileSystem.SpecialDirectories.MyDocuments, "YourNotes\Notes\")
     End Sub
