@@ -22,12 +22,12 @@ Public Class Updater
     End Sub
 
     Private Sub client_ProgressChanged(sender As Object, e As DownloadProgressChangedEventArgs)
-        Dim bytesin As Double = Double.Parse(e.BytesReceived.ToString())
-        Dim totalbytes As Double = Double.Parse(e.TotalBytesToReceive.ToString())
+        Dim bytesin As Double = e.BytesReceived
+        Dim totalbytes As Double = e.TotalBytesToReceive
         Dim percentage As Double = bytesin / totalbytes * 100
 
         If totalbytes > 0 Then
-            pgr_Update.Value = Integer.Parse(Math.Truncate(percentage).ToString())
+            pgr_Update.Value = CInt(Math.Truncate(percentage))
         End If
     End Sub
 
